@@ -388,9 +388,11 @@ Public Class Form1
                     ' This is reset so the next song's SET list starts without a leading comma.
                     dataChanged = False
                 Else
-                    ' With no box checked this returns at the first matched song and before the
-                    ' commit. The playlists tab and Button6 then stay unavailable.
+                    ' With no box checked this returns at the first matched song, and the pending
+                    ' transaction is rolled back so the next run can write. The playlists tab and
+                    ' Button6 then stay unavailable.
                     LaError.Text = "At least one field must be checked!"
+                    cmdTrans.Rollback()
                     Exit Sub
                 End If
             Else

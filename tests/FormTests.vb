@@ -152,7 +152,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub StartMigrationWithNoFieldCheckedWritesNothing()
+    Public Sub StartMigrationWithNoFieldCheckedWritesNothingUntilOneIs()
         Dim form As Form1 = ShownForm(Doctype)
         form.Button1.PerformClick()
         form.cbDateAdded.Checked = False
@@ -163,6 +163,10 @@ Public Class FormTests
         Assert.Equal("At least one field must be checked!", form.LaError.Text)
         Assert.False(form.Button6.Enabled)
         Assert.IsType(Of DBNull)(Query(form.sPathDB, "select timesplayed from songs where songid = 12"))
+        form.cbPlayCounter.Checked = True
+        form.Button2.PerformClick()
+        Assert.Equal(5L, Query(form.sPathDB, "select timesplayed from songs where songid = 12"))
+        Assert.IsType(Of DBNull)(Query(form.sPathDB, "select rating from songs where songid = 12"))
         form.Close()
     End Sub
 
