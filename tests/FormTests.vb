@@ -176,7 +176,7 @@ Public Class FormTests
         form.Button6.PerformClick()
         Assert.Same(form.iTunesPlaylists, form.TabControl1.SelectedTab)
         form.Button5.PerformClick()
-        Assert.Equal("Library,Mix", Query(form.sPathDB, "select group_concat(std_playlist_name) from std_playlist order by std_playlist_order"))
+        Assert.Equal("Library,Mix", Query(form.sPathDB, "select group_concat(std_playlist_name) from (select std_playlist_name from std_playlist order by std_playlist_order)"))
         Assert.Equal("12", Query(form.sPathDB, "select group_concat(songid) from std_playlist_song s join std_playlist p on s.std_playlist_id = p.std_playlist_id where std_playlist_name = 'Mix'"))
         form.Close()
     End Sub

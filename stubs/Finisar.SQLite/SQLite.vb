@@ -25,7 +25,6 @@ Namespace Finisar.SQLite
 
     Public Class SQLiteCommand
         Private ReadOnly inner As Mono.Data.Sqlite.SqliteCommand
-        Private myTransaction As SQLiteTransaction
 
         Friend Sub New(ByVal command As Mono.Data.Sqlite.SqliteCommand)
             inner = command
@@ -40,12 +39,8 @@ Namespace Finisar.SQLite
             End Set
         End Property
 
-        Public Property Transaction() As SQLiteTransaction
-            Get
-                Return myTransaction
-            End Get
+        Public WriteOnly Property Transaction() As SQLiteTransaction
             Set(ByVal value As SQLiteTransaction)
-                myTransaction = value
                 inner.Transaction = value.inner
             End Set
         End Property
