@@ -46,9 +46,8 @@ Public Class Form1
         Dim childNodes As XmlNodeList
 
         ' If the first load fails, the file is copied to a temp file without its DOCTYPE line and
-        ' loaded again. If that also fails, the error only goes to the console, doc stays empty,
-        ' and the SelectSingleNode below returns Nothing. Touching its ChildNodes then throws, and
-        ' the Button1 handler shows that as a message box.
+        ' loaded again. If that also fails, the error goes to the console and is thrown on, and the
+        ' Button1 handler shows it as a message box.
         Try
             doc.Load(sPathXML)
         Catch
@@ -76,6 +75,7 @@ Public Class Form1
 
             Catch e As Exception
                 Console.WriteLine("The process failed: {0}", e.ToString())
+                Throw
             End Try
         End Try
 
@@ -295,7 +295,8 @@ Public Class Form1
         cnLite.Open()
 
         Dim cmd As SQLiteCommand = cnLite.CreateCommand()
-        ' All updates share one transaction, committed at 361.
+        ' All updates share one transaction. It is committed after the loop, or rolled back if a step
+        ' fails.
         Dim cmdTrans As IDbTransaction = cnLite.BeginTransaction()
         cmd.Transaction = CType(cmdTrans, SQLiteTransaction)
 
@@ -310,106 +311,116 @@ Public Class Form1
         Dim counternok As Integer = 0
         dataChanged = False
 
-        For Each NextRow In myTable.Rows
-            SongFile = NextRow.Item("File")
-            ' The file path is lowercased, so a row matches only if its stored Filename is
-            ' lowercase too. Embedded double quotes are doubled so the path stays one quoted
-            ' token.
-            cmd.CommandText = "Select SongID from Songs where Filename = """ & SongFile.ToLower.Replace("""", """""") & """"
-            ' When no row matches, ExecuteScalar returns Nothing, which becomes 0 in an Integer.
-            ' That is why the test below is "> 0".
-            SongID = cmd.ExecuteScalar
-            If SongID > 0 Then
-                NextRow("Success") = True
-                NextRow("MusikCubeID") = SongID
-                counterok = counterok + 1
-                Dim mySQLString As StringBuilder = New StringBuilder
-                mySQLString.Append("UPDATE songs SET ")
+        Try
+            For Each NextRow In myTable.Rows
+                ' A track without a Location has a DBNull File, which becomes an empty path that
+                ' matches no song.
+                SongFile = NextRow.Item("File").ToString
+                ' The file path is lowercased, so a row matches only if its stored Filename is
+                ' lowercase too. Embedded double quotes are doubled so the path stays one quoted
+                ' token.
+                cmd.CommandText = "Select SongID from Songs where Filename = """ & SongFile.ToLower.Replace("""", """""") & """"
+                ' When no row matches, ExecuteScalar returns Nothing, which becomes 0 in an Integer.
+                ' That is why the test below is "> 0".
+                SongID = cmd.ExecuteScalar
+                If SongID > 0 Then
+                    NextRow("Success") = True
+                    NextRow("MusikCubeID") = SongID
+                    counterok = counterok + 1
+                    Dim mySQLString As StringBuilder = New StringBuilder
+                    mySQLString.Append("UPDATE songs SET ")
 
-                ' dataChanged also marks that a field is already in the SET list, so a comma goes
-                ' only before the second and later fields. Example with only last played and
-                ' rating checked: UPDATE songs SET lastplayed = '2010-05-01 12:00:00',rating = 4
-                ' where SongID = 12
-                If cbDateAdded.Checked Then
-                    If Not IsDBNull(NextRow.Item("DateAdded")) Then
-                        mySQLString.Append("timeadded = '" & _
-                            Format(NextRow.Item("DateAdded"), "yyyy-MM-dd HH:mm:ss") & "'")
-                    Else
-                        mySQLString.Append("timeadded = null")
+                    ' dataChanged also marks that a field is already in the SET list, so a comma goes
+                    ' only before the second and later fields. Example with only last played and
+                    ' rating checked: UPDATE songs SET lastplayed = '2010-05-01 12:00:00',rating = 4
+                    ' where SongID = 12
+                    If cbDateAdded.Checked Then
+                        If Not IsDBNull(NextRow.Item("DateAdded")) Then
+                            mySQLString.Append("timeadded = '" & _
+                                Format(NextRow.Item("DateAdded"), "yyyy-MM-dd HH:mm:ss") & "'")
+                        Else
+                            mySQLString.Append("timeadded = null")
+                        End If
+                        dataChanged = True
                     End If
-                    dataChanged = True
-                End If
 
-                If cbLastPlayed.Checked Then
+                    If cbLastPlayed.Checked Then
+                        If dataChanged Then
+                            mySQLString.Append(",")
+                        End If
+                        ' DataRow column lookup ignores case here, so "lastPlayed" finds the
+                        ' LastPlayed column.
+                        If Not IsDBNull(NextRow.Item("lastPlayed")) Then
+                            mySQLString.Append("lastplayed = '" & _
+                                Format(NextRow.Item("lastPlayed"), "yyyy-MM-dd HH:mm:ss") & "'")
+                        Else
+                            mySQLString.Append("lastplayed = null")
+                        End If
+                        dataChanged = True
+                    End If
+
+                    If cbPlayCounter.Checked Then
+                        If dataChanged Then
+                            mySQLString.Append(",")
+                        End If
+                        If Not IsDBNull(NextRow.Item("PlayCount")) Then
+                            mySQLString.Append("timesplayed = '" & NextRow.Item("PlayCount") & "'")
+                        Else
+                            mySQLString.Append("timesplayed = null")
+                        End If
+                        dataChanged = True
+                    End If
+
+                    If cbRatingd.Checked Then
+                        If dataChanged Then
+                            mySQLString.Append(",")
+                        End If
+                        If Not IsDBNull(NextRow.Item("Rating")) Then
+                            mySQLString.Append("rating = " & NextRow.Item("Rating"))
+                        Else
+                            mySQLString.Append("rating = null")
+                        End If
+                        dataChanged = True
+                    End If
+
                     If dataChanged Then
-                        mySQLString.Append(",")
-                    End If
-                    ' DataRow column lookup ignores case here, so "lastPlayed" finds the
-                    ' LastPlayed column.
-                    If Not IsDBNull(NextRow.Item("lastPlayed")) Then
-                        mySQLString.Append("lastplayed = '" & _
-                            Format(NextRow.Item("lastPlayed"), "yyyy-MM-dd HH:mm:ss") & "'")
+
+                        mySQLString.Append(" where SongID = " & CStr(SongID))
+
+                        cmd.CommandText = mySQLString.ToString
+                        cmd.ExecuteNonQuery()
+                        ' This is reset so the next song's SET list starts without a leading comma.
+                        dataChanged = False
                     Else
-                        mySQLString.Append("lastplayed = null")
+                        ' With no box checked this returns at the first matched song, and the pending
+                        ' transaction is rolled back so the next run can write. The playlists tab and
+                        ' Button6 then stay unavailable.
+                        LaError.Text = "At least one field must be checked!"
+                        cmdTrans.Rollback()
+                        Exit Sub
                     End If
-                    dataChanged = True
-                End If
-
-                If cbPlayCounter.Checked Then
-                    If dataChanged Then
-                        mySQLString.Append(",")
-                    End If
-                    If Not IsDBNull(NextRow.Item("PlayCount")) Then
-                        mySQLString.Append("timesplayed = '" & NextRow.Item("PlayCount") & "'")
-                    Else
-                        mySQLString.Append("timesplayed = null")
-                    End If
-                    dataChanged = True
-                End If
-
-                If cbRatingd.Checked Then
-                    If dataChanged Then
-                        mySQLString.Append(",")
-                    End If
-                    If Not IsDBNull(NextRow.Item("Rating")) Then
-                        mySQLString.Append("rating = " & NextRow.Item("Rating"))
-                    Else
-                        mySQLString.Append("rating = null")
-                    End If
-                    dataChanged = True
-                End If
-
-                If dataChanged Then
-
-                    mySQLString.Append(" where SongID = " & CStr(SongID))
-
-                    cmd.CommandText = mySQLString.ToString
-                    cmd.ExecuteNonQuery()
-                    ' This is reset so the next song's SET list starts without a leading comma.
-                    dataChanged = False
                 Else
-                    ' With no box checked this returns at the first matched song, and the pending
-                    ' transaction is rolled back so the next run can write. The playlists tab and
-                    ' Button6 then stay unavailable.
-                    LaError.Text = "At least one field must be checked!"
-                    cmdTrans.Rollback()
-                    Exit Sub
+                    NextRow("Success") = False
+                    counternok = counternok + 1
                 End If
-            Else
-                NextRow("Success") = False
-                counternok = counternok + 1
-            End If
 
-            ProgressBar1.Value += 1
-            LaPositive.Text = CStr(counterok) & " Songs migrated successfully."
-            LaNegative.Text = CStr(counternok) & " Songs not migrated because of bad filenames."
-            ' The whole loop runs on the UI thread, so the labels repaint only when forced.
-            LaPositive.Refresh()
-            LaNegative.Refresh()
+                ProgressBar1.Value += 1
+                LaPositive.Text = CStr(counterok) & " Songs migrated successfully."
+                LaNegative.Text = CStr(counternok) & " Songs not migrated because of bad filenames."
+                ' The whole loop runs on the UI thread, so the labels repaint only when forced.
+                LaPositive.Refresh()
+                LaNegative.Refresh()
 
-        Next
+            Next
 
-        cmdTrans.Commit()
+            cmdTrans.Commit()
+        Catch
+            ' A failed query or commit would leave the transaction open and the database locked.
+            cmdTrans.Rollback()
+            Throw
+        Finally
+            cnLite.Close()
+        End Try
         ProgressBar1.Value = 0
 
         ' Playlists can be imported only after this point, because importPlaylist needs the
@@ -438,63 +449,70 @@ Public Class Form1
 
         ProgressBar1.Maximum = myPlaylists.Rows.Count
 
-        For Each NextRow In myPlaylists.Rows
-            ProgressBar1.Value += 1
-            If NextRow("CopyToMusikCube") Then
-                '1. check for existing playlist
-                thecommand = "SELECT * from std_playlist where std_playlist_name = """ & NextRow("Name").ToString.Replace("""", """""") & """"
-                cmd.CommandText = thecommand
-
-                ' ExecuteScalar is Nothing only when no playlist has this name. An existing
-                ' playlist of the same name is skipped, songs included.
-                If IsNothing(cmd.ExecuteScalar) Then
-
-                    ' This query only tests for an empty table. max() over no rows is NULL, so the
-                    ' first playlist gets order 0. Later ones compute max+1 inside the insert
-                    ' itself.
-                    thecommand = "SELECT max(std_playlist_order)+1 from std_playlist"
+        Try
+            For Each NextRow In myPlaylists.Rows
+                ProgressBar1.Value += 1
+                If NextRow("CopyToMusikCube") Then
+                    '1. check for existing playlist
+                    thecommand = "SELECT * from std_playlist where std_playlist_name = """ & NextRow("Name").ToString.Replace("""", """""") & """"
                     cmd.CommandText = thecommand
 
+                    ' ExecuteScalar is Nothing only when no playlist has this name. An existing
+                    ' playlist of the same name is skipped, songs included.
+                    If IsNothing(cmd.ExecuteScalar) Then
 
-                    Dim order As String
-                    If IsDBNull(cmd.ExecuteScalar) Then order = "0" Else order = "(Select max(std_playlist_order)+1 from std_playlist)"
+                        ' This query only tests for an empty table. max() over no rows is NULL, so the
+                        ' first playlist gets order 0. Later ones compute max+1 inside the insert
+                        ' itself.
+                        thecommand = "SELECT max(std_playlist_order)+1 from std_playlist"
+                        cmd.CommandText = thecommand
 
-                    'regular playlist
-                    thecommand = "insert into std_playlist (std_playlist_id,std_playlist_name,std_playlist_order) values ((Select max(std_playlist_id)+1 from std_playlist),""" & NextRow("Name").ToString.Replace("""", """""") & """," & order & ")"
-                    cmd.CommandText = thecommand
-                    cmd.ExecuteNonQuery()
 
-                    'get the recently added playlist record id
-                    cmd.CommandText = "SELECT last_insert_rowid()"
-                    newRowID = cmd.ExecuteScalar()
-                    newid = System.Convert.ToInt32(newRowID.ToString())
+                        Dim order As String
+                        If IsDBNull(cmd.ExecuteScalar) Then order = "0" Else order = "(Select max(std_playlist_order)+1 from std_playlist)"
 
-                    NextRow("MusikCubeID") = newid
+                        'regular playlist
+                        thecommand = "insert into std_playlist (std_playlist_id,std_playlist_name,std_playlist_order) values ((Select max(std_playlist_id)+1 from std_playlist),""" & NextRow("Name").ToString.Replace("""", """""") & """," & order & ")"
+                        cmd.CommandText = thecommand
+                        cmd.ExecuteNonQuery()
 
-                    'now lets add the songs
-                    Dim playlistsongrows(), songfromlib() As DataRow
-                    Dim nextsong As DataRow
+                        'get the recently added playlist record id
+                        cmd.CommandText = "SELECT last_insert_rowid()"
+                        newRowID = cmd.ExecuteScalar()
+                        newid = System.Convert.ToInt32(newRowID.ToString())
 
-                    playlistsongrows = myPlaylistSongs.Select("PlaylistID = " & NextRow("PlaylistID"))
+                        NextRow("MusikCubeID") = newid
 
-                    For Each nextsong In playlistsongrows
-                        ' Songs that found no match in updateMCDB have a DBNull MusikCubeID and
-                        ' are left out of the playlist.
-                        songfromlib = myTable.Select("iTunesID=" & nextsong("iTunesID"))
-                        If Not IsDBNull(songfromlib(0)("MusikCubeID")) Then
-                            ' Songs are inserted in the order of the playlist's array, each with
-                            ' the next std_playlist_songid after the current max.
-                            thecommand = "insert into std_playlist_song (std_playlist_songid ,std_playlist_id ,songid ) values ((Select max(std_playlist_songid)+1 from std_playlist_song)," & CStr(newid) & "," & songfromlib(0)("MusikCubeID") & ")"
-                            cmd.CommandText = thecommand
+                        'now lets add the songs
+                        Dim playlistsongrows(), songfromlib() As DataRow
+                        Dim nextsong As DataRow
 
-                            cmd.ExecuteNonQuery()
-                        End If
-                    Next
+                        playlistsongrows = myPlaylistSongs.Select("PlaylistID = " & NextRow("PlaylistID"))
+
+                        For Each nextsong In playlistsongrows
+                            ' Songs that found no match in updateMCDB have a DBNull MusikCubeID and
+                            ' are left out of the playlist.
+                            songfromlib = myTable.Select("iTunesID=" & nextsong("iTunesID"))
+                            If Not IsDBNull(songfromlib(0)("MusikCubeID")) Then
+                                ' Songs are inserted in the order of the playlist's array, each with
+                                ' the next std_playlist_songid after the current max.
+                                thecommand = "insert into std_playlist_song (std_playlist_songid ,std_playlist_id ,songid ) values ((Select max(std_playlist_songid)+1 from std_playlist_song)," & CStr(newid) & "," & songfromlib(0)("MusikCubeID") & ")"
+                                cmd.CommandText = thecommand
+
+                                cmd.ExecuteNonQuery()
+                            End If
+                        Next
+                    End If
                 End If
-            End If
-        Next
+            Next
 
-        cmdTrans.Commit()
+            cmdTrans.Commit()
+        Catch
+            cmdTrans.Rollback()
+            Throw
+        Finally
+            cnLite.Close()
+        End Try
 
     End Sub
 

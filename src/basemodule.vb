@@ -150,6 +150,16 @@ Module basemodule
         sText = Replace(sText, "%C3%BE", "þ")
         sText = Replace(sText, "%C3%BF", "ÿ")
         sText = Replace(sText, "%23", "#")
+        sText = Replace(sText, "%21", "!")
+        sText = Replace(sText, "%24", "$")
+        sText = Replace(sText, "%26", "&")
+        sText = Replace(sText, "%27", "'")
+        sText = Replace(sText, "%28", "(")
+        sText = Replace(sText, "%29", ")")
+        sText = Replace(sText, "%2B", "+")
+        sText = Replace(sText, "%2C", ",")
+        ' The percent sign is decoded after every other escape, so a decoded "%" never starts one.
+        sText = Replace(sText, "%25", "%")
         ' This runs last, after the prefix match that needs forward slashes. A backslash decoded
         ' from %5C is already in Windows form and is left alone.
         sText = Replace(sText, "/", "\")

@@ -14,9 +14,8 @@ Public Class FormTests
         "<key>Artist</key><string>Artist A</string>" &
         "<key>Date Added</key><date>2006-01-02T03:04:05Z</date><key>Play Count</key><integer>5</integer>" &
         "<key>Play Date UTC</key><date>2007-02-03T04:05:06Z</date><key>Rating</key><integer>80</integer>" &
-        "<key>Location</key><string>file://localhost/C:/Music/My%20Song%C3%A9.mp3</string></dict>" &
-        "<key>2</key><dict><key>Track ID</key><integer>2</integer><key>Name</key><string>Song B</string>" &
-        "<key>Location</key><string>file://localhost/C:/Music/missing.mp3</string></dict>" &
+        "<key>Location</key><string>file://localhost/C:/Music/My%20Song%C3%A9%20%28100%25%2C%20%26%27%2B%29.mp3</string></dict>" &
+        "<key>2</key><dict><key>Track ID</key><integer>2</integer><key>Name</key><string>Song B</string></dict>" &
         "</dict>" &
         "<key>Playlists</key><array>" &
         "<dict><key>Name</key><string>Library</string><key>Playlist ID</key><integer>100</integer>" &
@@ -44,7 +43,7 @@ Public Class FormTests
     Private Shared Function NewDatabase() As String
         Dim path As String = TempFile(".db")
         Query(path, File.ReadAllText("musik_u.sql") &
-              "insert into songs (songid, filename) values (12, 'c:\music\my songé.mp3');")
+              "insert into songs (songid, filename) values (12, 'c:\music\my songé (100%, &''+).mp3');")
         Return path
     End Function
 
@@ -125,7 +124,7 @@ Public Class FormTests
         Assert.Same(form.myTable, form.DataGrid1.DataSource)
         Dim song As DataRow = form.myTable.Rows(0)
         Assert.Equal("Song A", song("Song"))
-        Assert.Equal("C:\Music\My Songé.mp3", song("File"))
+        Assert.Equal("C:\Music\My Songé (100%, &'+).mp3", song("File"))
         Assert.Equal(4, song("Rating"))
         Assert.Equal(5, song("PlayCount"))
         Assert.Equal(2, form.myTable.Rows.Count)
@@ -144,7 +143,7 @@ Public Class FormTests
         Assert.Equal(5L, Query(form.sPathDB, "select timesplayed from songs where songid = 12"))
         Assert.Equal(4L, Query(form.sPathDB, "select rating from songs where songid = 12"))
         Assert.Equal("1 Songs migrated successfully.", form.LaPositive.Text)
-        ' Song B's file is not in the database.
+        ' Song B has no file.
         Assert.Equal("1 Songs not migrated because of bad filenames.", form.LaNegative.Text)
         Assert.False(form.myTable.Rows(1)("Success"))
         Assert.True(form.Button6.Enabled)
@@ -167,6 +166,30 @@ Public Class FormTests
         form.Button2.PerformClick()
         Assert.Equal(5L, Query(form.sPathDB, "select timesplayed from songs where songid = 12"))
         Assert.IsType(Of DBNull)(Query(form.sPathDB, "select rating from songs where songid = 12"))
+        form.Close()
+    End Sub
+
+    <Fact>
+    Public Sub StartMigrationThatCannotCommitLeavesTheDatabaseFreeForTheNextTry()
+        Dim form As Form1 = ShownForm(Doctype)
+        form.Button1.PerformClick()
+        Dim closeMessage As New Timer With {.Interval = 500}
+        AddHandler closeMessage.Tick, Sub()
+                                          closeMessage.Stop()
+                                          Application.OpenForms(Application.OpenForms.Count - 1).Close()
+                                      End Sub
+        ' Another program reads the songs while the first try commits, so that commit fails.
+        Using reader As New SqliteConnection("Data Source=" & form.sPathDB)
+            reader.Open()
+            Using rows As SqliteDataReader = New SqliteCommand("select * from songs", reader).ExecuteReader()
+                rows.Read()
+                closeMessage.Start()
+                form.Button2.PerformClick()
+            End Using
+        End Using
+        Assert.IsType(Of DBNull)(Query(form.sPathDB, "select timesplayed from songs where songid = 12"))
+        form.Button2.PerformClick()
+        Assert.Equal(5L, Query(form.sPathDB, "select timesplayed from songs where songid = 12"))
         form.Close()
     End Sub
 

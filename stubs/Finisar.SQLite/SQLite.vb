@@ -14,6 +14,10 @@ Namespace Finisar.SQLite
             inner.Open()
         End Sub
 
+        Public Sub Close()
+            inner.Close()
+        End Sub
+
         Public Function CreateCommand() As SQLiteCommand
             Return New SQLiteCommand(inner.CreateCommand())
         End Function
