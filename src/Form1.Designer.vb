@@ -27,7 +27,7 @@ Partial Class Form1
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents dbpath As System.Windows.Forms.TextBox
     Friend WithEvents Button1 As System.Windows.Forms.Button
-    Friend WithEvents cbRatingd As System.Windows.Forms.CheckBox
+    Friend WithEvents cbRating As System.Windows.Forms.CheckBox
     Friend WithEvents cbPlayCounter As System.Windows.Forms.CheckBox
     Friend WithEvents cbLastPlayed As System.Windows.Forms.CheckBox
     Friend WithEvents cbDateAdded As System.Windows.Forms.CheckBox
@@ -74,7 +74,7 @@ Partial Class Form1
         Me.LaError = New System.Windows.Forms.Label
         Me.Button2 = New System.Windows.Forms.Button
         Me.cbDateAdded = New System.Windows.Forms.CheckBox
-        Me.cbRatingd = New System.Windows.Forms.CheckBox
+        Me.cbRating = New System.Windows.Forms.CheckBox
         Me.Label3 = New System.Windows.Forms.Label
         Me.cbPlayCounter = New System.Windows.Forms.CheckBox
         Me.cbLastPlayed = New System.Windows.Forms.CheckBox
@@ -226,7 +226,7 @@ Partial Class Form1
         Me.Panel1.Controls.Add(Me.LaError)
         Me.Panel1.Controls.Add(Me.Button2)
         Me.Panel1.Controls.Add(Me.cbDateAdded)
-        Me.Panel1.Controls.Add(Me.cbRatingd)
+        Me.Panel1.Controls.Add(Me.cbRating)
         Me.Panel1.Controls.Add(Me.Label3)
         Me.Panel1.Controls.Add(Me.cbPlayCounter)
         Me.Panel1.Controls.Add(Me.cbLastPlayed)
@@ -294,15 +294,15 @@ Partial Class Form1
         Me.cbDateAdded.TabIndex = 13
         Me.cbDateAdded.Text = "Date added file to library"
         '
-        'cbRatingd
+        'cbRating
         '
-        Me.cbRatingd.Checked = True
-        Me.cbRatingd.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.cbRatingd.Location = New System.Drawing.Point(56, 104)
-        Me.cbRatingd.Name = "cbRatingd"
-        Me.cbRatingd.Size = New System.Drawing.Size(189, 24)
-        Me.cbRatingd.TabIndex = 16
-        Me.cbRatingd.Text = "rating"
+        Me.cbRating.Checked = True
+        Me.cbRating.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.cbRating.Location = New System.Drawing.Point(56, 104)
+        Me.cbRating.Name = "cbRating"
+        Me.cbRating.Size = New System.Drawing.Size(189, 24)
+        Me.cbRating.TabIndex = 16
+        Me.cbRating.Text = "rating"
         '
         'Label3
         '

@@ -371,7 +371,7 @@ Public Class Form1
                         dataChanged = True
                     End If
 
-                    If cbRatingd.Checked Then
+                    If cbRating.Checked Then
                         If dataChanged Then
                             mySQLString.Append(",")
                         End If

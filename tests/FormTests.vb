@@ -157,7 +157,7 @@ Public Class FormTests
         form.cbDateAdded.Checked = False
         form.cbLastPlayed.Checked = False
         form.cbPlayCounter.Checked = False
-        form.cbRatingd.Checked = False
+        form.cbRating.Checked = False
         form.Button2.PerformClick()
         Assert.Equal("At least one field must be checked!", form.LaError.Text)
         Assert.False(form.Button6.Enabled)
