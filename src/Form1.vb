@@ -444,7 +444,6 @@ Public Class Form1
 
         Dim newid As Integer
         Dim NextRow As DataRow
-        Dim newRowID As New Object()
         Dim thecommand As String
 
         ProgressBar1.Maximum = myPlaylists.Rows.Count
@@ -478,8 +477,7 @@ Public Class Form1
 
                         'get the recently added playlist record id
                         cmd.CommandText = "SELECT last_insert_rowid()"
-                        newRowID = cmd.ExecuteScalar()
-                        newid = System.Convert.ToInt32(newRowID.ToString())
+                        newid = System.Convert.ToInt32(cmd.ExecuteScalar())
 
                         NextRow("MusikCubeID") = newid
 
