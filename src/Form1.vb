@@ -254,7 +254,7 @@ Public Class Form1
                         For Each songnode As XmlNode In songchildNodes
                             Dim songRow As DataRow = myPlaylistSongs.NewRow()
                             ' sub1 is reused here. The loop still walks songchildNodes, which was
-                            ' taken from the array at 228.
+                            ' taken from the playlist's array above.
                             sub1 = songnode.SelectSingleNode("key[.='Track ID']", nsmgr)
                             If Not sub1 Is Nothing Then
                                 songRow("iTunesID") = sub1.NextSibling.InnerText
