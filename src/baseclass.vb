@@ -6,14 +6,14 @@ Public Class baseclass
     ''' </summary>
     <STAThread()> _
     Public Shared Sub Main()
-        Dim a As New Form1
+        Dim mainForm As New Form1
 
         ' Set before the form is shown, so the playlist songs grid stays hidden at startup until
         ' code makes it visible.
-        a.dgPlaylistSongs.Visible = False
+        mainForm.dgPlaylistSongs.Visible = False
 
         ' Filled in before Application.Run so the notes are already present on first display.
-        a.TextBox1.Text = "Some information:" & vbNewLine & vbNewLine & _
+        mainForm.TextBox1.Text = "Some information:" & vbNewLine & vbNewLine & _
         "The iTunes XML-library file can be normally found in 'my documents\my music\itunes\iTunes Music Library.xml'." & vbNewLine & _
         "The musikcube database file is normally placed in 'Documents And Settings\username\.musicproject\musik_u.db'." & vbNewLine & _
         "The iTunes Library will not be changed by the application." & vbNewLine & _
@@ -23,13 +23,13 @@ Public Class baseclass
         "Careful users can just make a copy of the musikcube database file." & vbNewLine & _
         "Enjoy!"
 
-        a.TextBox2.Text = "This application is written by:" & vbNewLine & vbNewLine & _
+        mainForm.TextBox2.Text = "This application is written by:" & vbNewLine & vbNewLine & _
         "Max Mustermann in 02/2007" & vbNewLine & _
         "more information on: http://www.author.example/about.aspx"
 
         ' Blocks on the message loop until this window closes; Main then returns and the process
         ' ends.
-        Application.Run(a)
+        Application.Run(mainForm)
 
     End Sub
 
